@@ -1,0 +1,8 @@
+Public Class aBox1
+
+    '<summary>close the about box</summary>
+    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
+        Me.Close()
+    End Sub
+
+End Class
