@@ -106,7 +106,7 @@ Public Class mainApp1
         Me.MinToolStripMenuItem.Enabled = True
         Me.CustomToolStripMenuItem.Enabled = True
         Me.NormalPlaybackRateToolStripMenuItem.Enabled = True
-        Me.DecreasePlaybackRateToolStripMenuItem.Enabled = False
+        Me.DecreasePlaybackRateToolStripMenuItem.Enabled = True
         Me.IncreasePlaybackRateToolStripMenuItem.Enabled = True
         Me.HalfSpeedToolStripMenuItem.Enabled = True
         Me.DoubleSpeedToolStripMenuItem.Enabled = True
@@ -133,6 +133,55 @@ Public Class mainApp1
 
         ' The timer starts last, and its tick does nothing unless the state is Running.
         Timer1.[Enabled] = True
+    End Sub
+
+    '<summary>Build the filter graph for the file and play it</summary>
+    '<param name="fName">file to render</param>
+    Private Sub PlayMedia(ByVal fName As String)
+        Dim hr As Integer = 0
+        Try
+            Me.graphBuilder = New FilterGraph
+            hr = Me.graphBuilder.RenderFile(fName, Nothing)
+            DsError.ThrowExceptionForHR(hr)
+
+            Me.mediaControl = CType(Me.graphBuilder, IMediaControl)
+            Me.mediaEventEx = CType(Me.graphBuilder, IMediaEventEx)
+            Me.mediaSeeking = CType(Me.graphBuilder, IMediaSeeking)
+            Me.mediaPosition = CType(Me.graphBuilder, IMediaPosition)
+            Me.videoWindow = CType(Me.graphBuilder, IVideoWindow)
+            Me.basicVideo = CType(Me.graphBuilder, IBasicVideo)
+            Me.basicAudio = CType(Me.graphBuilder, IBasicAudio)
+            Me.frameStep = CType(Me.graphBuilder, IVideoFrameStep)
+
+            CheckType()
+
+            '--Put the video in VidScreenBox at its own size
+            If Not Me.isAudioOnly Then
+                hr = Me.videoWindow.put_Owner(UseHand)
+                DsError.ThrowExceptionForHR(hr)
+
+                hr = Me.videoWindow.put_WindowStyle(WindowStyle.Child Or WindowStyle.ClipSiblings Or WindowStyle.ClipChildren)
+                DsError.ThrowExceptionForHR(hr)
+
+                VideoWindowSize(1, 1)
+            End If
+
+            '--Graph events go to this form
+            hr = Me.mediaEventEx.SetNotifyWindow(Me.Handle, WMGraphNotify, IntPtr.Zero)
+            DsError.ThrowExceptionForHR(hr)
+
+            rot = New DsROTEntry(Me.graphBuilder)
+
+            '--Run the graph
+            currentPlaybackRate = 1.0
+            hr = Me.mediaControl.Run()
+            DsError.ThrowExceptionForHR(hr)
+            currentState = PlayState.Running
+
+        Catch e As Exception
+            MsgBox("Error " + e.Message, MsgBoxStyle.Critical, "Error")
+            RaiseEvent MedClose()
+        End Try
     End Sub
 
 #Region " Helper functions..."
