@@ -1,6 +1,6 @@
-' Stand-in for Windows DirectShow's filter graph: it reads the RIFF headers of a WAVE or AVI file
-' for the clip's length and frame size and keeps time with a clock. Nothing is played or drawn;
-' the video window only keeps what it is given.
+' Stand-in for Windows DirectShow and its DirectShowLib wrapper: the filter graph. It reads the RIFF
+' headers of a WAVE or AVI file for the clip's length and frame size and keeps time with a clock.
+' Nothing is played or drawn; the video window only keeps what it is given.
 
 Public Class FilterGraph
     Implements IGraphBuilder, IMediaControl, IMediaEventEx, IVideoWindow, IBasicAudio, IBasicVideo, IMediaPosition, IMediaSeeking, IVideoFrameStep
