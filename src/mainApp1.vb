@@ -117,7 +117,7 @@ Public Class mainApp1
         Me.FullScreenToolStripMenuItem.Enabled = True
 
         ' The handle is VidScreenBox's and the control is this form, so resizing the video resizes
-        ' the form's client area, which also holds the 24-pixel menu strip.
+        ' the form's client area, which also holds the menu strip above VidScreenBox.
         UseHand = VidHand
         UseCtrl = VidCtrl
         filename = fName
@@ -278,7 +278,7 @@ Public Class mainApp1
             Height = (Height * nMultiplier) / nDivider
 
             '--Set windows size
-            Me.UseCtrl.ClientSize = New System.Drawing.Size(Width, Height)
+            Me.UseCtrl.ClientSize = New System.Drawing.Size(Width, Height + Me.MenuStrip1.Height)
             ' The form resize is processed before the video window is positioned, at 0,0 in its
             ' owner, to the same width and height.
             System.Windows.Forms.Application.DoEvents()
@@ -310,9 +310,6 @@ Public Class mainApp1
 
             SetFormTitle()
             currentState = PlayState.Stopped
-            ' With isAudioOnly set True here, CloseInterfaces skips hiding the video window and
-            ' clearing its owner.
-            Me.isAudioOnly = True
             Me.isFullScreen = False
 
             Me.MaxToolStripMenuItem.Enabled = False
@@ -331,6 +328,9 @@ Public Class mainApp1
 
             filename = ""
             CloseInterfaces()
+            ' isAudioOnly is set True only once CloseInterfaces has hidden the video window and
+            ' cleared its owner.
+            Me.isAudioOnly = True
             ' Init ends the close, and the timer treats it like Stopped and Paused.
             currentState = PlayState.Init
         Catch e As Exception
@@ -506,17 +506,37 @@ Public Class mainApp1
 
     '<summary>Start playing the selected file</summary>
     Private Sub PlayToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlayToolStripMenuItem.Click
+        If mediaControl Is Nothing Then
+            Return
+        End If
         mediaControl.Run()
+        currentState = PlayState.Running
+        SetFormTitle()
     End Sub
 
     '<summary>pause, resume</summary>
     Private Sub PauseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PauseToolStripMenuItem.Click
-        mediaControl.Pause()
+        If mediaControl Is Nothing Then
+            Return
+        End If
+        If currentState = PlayState.Paused Then
+            mediaControl.Run()
+            currentState = PlayState.Running
+        Else
+            mediaControl.Pause()
+            currentState = PlayState.Paused
+        End If
+        SetFormTitle()
     End Sub
 
     '<summary>stop and reset to start</summary>
     Private Sub StopToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StopToolStripMenuItem.Click
+        If mediaControl Is Nothing Then
+            Return
+        End If
         mediaControl.Stop()
+        currentState = PlayState.Stopped
+        SetFormTitle()
 
         '--Set positions with default 
         mediaPosition.put_CurrentPosition(0.0)
@@ -642,12 +662,20 @@ Public Class mainApp1
     Private Sub CustomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CustomToolStripMenuItem.Click
         Dim hr As Integer = 0
         Dim nVolume As Integer
-        ' Cancel or an empty box returns "", which CInt rejects with an InvalidCastException that
-        ' nothing here catches.
-        nVolume = CInt(InputBox("Enter New Volume", "Volume", CStr(currentVolume)))
-        Me.basicAudio.put_Volume(nVolume)
-        DsError.ThrowExceptionForHR(hr)
-        currentVolume = nVolume
+        Dim strVolume As String
+        strVolume = InputBox("Enter New Volume", "Volume", CStr(currentVolume))
+        ' Cancel or an empty box returns "", which leaves the volume as it is.
+        If Not IsNumeric(strVolume) Then
+            Return
+        End If
+        Try
+            nVolume = CInt(strVolume)
+            hr = Me.basicAudio.put_Volume(nVolume)
+            DsError.ThrowExceptionForHR(hr)
+            currentVolume = nVolume
+        Catch ex As Exception
+            MsgBox("Error " + ex.Message, MsgBoxStyle.Critical, "Error")
+        End Try
     End Sub
 
     ' <summary>Update the current Time</summary>

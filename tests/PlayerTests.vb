@@ -111,7 +111,7 @@ Public Class PlayerTests
         Dim video As String = Avi()
         Open(video)
         Assert.Equal("Video - Playing - " + video, form.Text)
-        Assert.Equal(New Drawing.Size(320, 240), form.ClientSize)
+        Assert.Equal(New Drawing.Size(320, 240), form.VidScreenBox.Size)
         AssertGraphItems(True)
 
         Dim audio As String = Wav(3)
@@ -139,14 +139,14 @@ Public Class PlayerTests
 
     <Fact>
     Public Sub PauseHoldsStopRewindsPlayGoesOn()
-        Open(Wav(3))
+        Dim clip As String = Wav(3)
+        Open(clip)
         Wait(1.1)
         form.PauseToolStripMenuItem.PerformClick()
         Wait(0.6)
         Assert.Equal("00:00:01 - 00:00:03", Position())
         form.StopToolStripMenuItem.PerformClick()
-        Wait(0.3)
-        Assert.Equal("00:00:00 - 00:00:03", Position())
+        Assert.Equal("Audio - Stopped - " + clip, form.Text)
         form.PlayToolStripMenuItem.PerformClick()
         Wait(1.1)
         Assert.Equal("00:00:01 - 00:00:03", Position())
@@ -154,14 +154,22 @@ Public Class PlayerTests
 
     <Fact>
     Public Sub CloseAndClosingTheWindowReleaseTheGraph()
-        Open(Wav(3))
+        Open(Avi())
+        Dim video As Object = Field(form, "graphBuilder")
         form.CloseToolStripMenuItem.PerformClick()
         Wait(0.3)
         Assert.Equal("Media Player", form.Text)
         AssertGraphItems(False)
         Assert.Null(Field(form, "mediaControl"))
+        Assert.Equal(OABool.False, CType(Field(video, "visible"), OABool))
+        Assert.Equal(IntPtr.Zero, CType(Field(video, "owner"), IntPtr))
+        ' Play, Pause and Stop with no clip do nothing.
+        For Each item As ToolStripMenuItem In {form.PlayToolStripMenuItem, form.PauseToolStripMenuItem, form.StopToolStripMenuItem}
+            item.PerformClick()
+        Next
+        Assert.Equal("Media Player", form.Text)
 
-        Open(Avi())
+        Open(Wav(3))
         form.Close()
         Assert.Null(Field(form, "mediaControl"))
     End Sub
@@ -170,13 +178,13 @@ Public Class PlayerTests
     Public Sub SizesScaleTheClientAreaFromTheFrameSize()
         Open(Avi())
         form.HalfSize50ToolStripMenuItem.PerformClick()
-        Assert.Equal(New Drawing.Size(160, 120), form.ClientSize)
+        Assert.Equal(New Drawing.Size(160, 120), form.VidScreenBox.Size)
         form.Size75ToolStripMenuItem.PerformClick()
-        Assert.Equal(New Drawing.Size(240, 180), form.ClientSize)
+        Assert.Equal(New Drawing.Size(240, 180), form.VidScreenBox.Size)
         form.DoubleSize200ToolStripMenuItem.PerformClick()
-        Assert.Equal(New Drawing.Size(640, 480), form.ClientSize)
+        Assert.Equal(New Drawing.Size(640, 480), form.VidScreenBox.Size)
         form.NormalSize100ToolStripMenuItem.PerformClick()
-        Assert.Equal(New Drawing.Size(320, 240), form.ClientSize)
+        Assert.Equal(New Drawing.Size(320, 240), form.VidScreenBox.Size)
     End Sub
 
     <Fact>
@@ -228,6 +236,11 @@ Public Class PlayerTests
         typed = "-2500"
         form.CustomToolStripMenuItem.PerformClick()
         Assert.Equal({"Volume"}, answered)
+        Assert.Equal(-2500, Graph("volume"))
+        ' An empty box, as Cancel gives, leaves the volume as it is.
+        typed = ""
+        form.CustomToolStripMenuItem.PerformClick()
+        Assert.Equal({"Volume", "Volume"}, answered)
         Assert.Equal(-2500, Graph("volume"))
     End Sub
 
