@@ -132,7 +132,7 @@ Public Class mainApp1
         SetFormTitle() 'Set Form Title
 
         ' The timer starts last, and its tick does nothing unless the state is Running.
-        Timer1.[Enabled] = True
+        Timer1.Enabled = True
     End Sub
 
     '<summary>Build the filter graph for the file and play it</summary>
