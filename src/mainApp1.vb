@@ -471,7 +471,7 @@ Public Class mainApp1
 
 #Region " Application Event Handlers (Form)"
 
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub mainApp1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         CloseClip()
     End Sub
 
@@ -639,7 +639,7 @@ Public Class mainApp1
         If e.KeyChar = ChrW(Keys.Escape) Then
             FullScreenSwitch()
         End If ''isFullScreenmode = false
-    End Sub 'form1_keypress
+    End Sub 'mainApp1_KeyPress
 
     '<summary>Set Max Volume</summary>
     Private Sub MaxToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaxToolStripMenuItem.Click
