@@ -187,7 +187,6 @@ Public Class mainApp1
 #Region " Helper functions..."
     '<summary>Set the form caption</summary>
     Private Sub SetFormTitle()
-        Dim hr As Integer = 0
         Dim formCaption As String
 
         ' In VB a string compared with Nothing matches both Nothing and "", so a cleared filename
@@ -195,8 +194,6 @@ Public Class mainApp1
         If filename = Nothing Then
             Text = "Media Player"
         Else
-            formCaption = ""
-
             '--Add Type of File to the Form
             If isAudioOnly Then
                 formCaption = "Audio"
@@ -215,8 +212,6 @@ Public Class mainApp1
                 formCaption += " - Stopped - "
             End If
             Text = formCaption + filename
-            formCaption = Nothing
-
         End If ''filename = nothing
 
     End Sub
@@ -227,8 +222,6 @@ Public Class mainApp1
         Dim nVisible As OABool
 
         Try
-            hr = 0
-
             ' Or evaluates both sides; either interface missing marks the clip as audio only.
             If Me.basicVideo Is Nothing Or Me.videoWindow Is Nothing Then
                 Me.isAudioOnly = True
@@ -260,8 +253,6 @@ Public Class mainApp1
         Dim Height As Integer
 
         Try
-            hr = 0
-
             '--Get video windows width and Height
             hr = Me.basicVideo.GetVideoSize(Width, Height)
 
@@ -305,7 +296,6 @@ Public Class mainApp1
     Private Sub CloseClip()
 
         Try
-            Dim hr As Integer = 0
             'Set Form Title
 
             SetFormTitle()
@@ -344,8 +334,6 @@ Public Class mainApp1
     Private Sub CloseInterfaces()
         Dim hr As Integer
         Try
-            hr = 0
-
             'If not audio only then make videowindow invisible
             If Not Me.isAudioOnly Then
                 hr = Me.videoWindow.put_Visible(OABool.False)
@@ -403,7 +391,6 @@ Public Class mainApp1
             If isAudioOnly Then
                 Return
             End If
-            hr = 0
 
             If Not (isFullScreen) Then
 
@@ -716,9 +703,6 @@ Public Class mainApp1
 
         'Update text of the medial position box
         Me.MediaPositionToolStripMenuItem.Text = strTemp
-
-        runTime = 0
-        runLength = 0
     End Sub
 #End Region
 
