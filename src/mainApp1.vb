@@ -49,7 +49,7 @@ Public Class mainApp1
     Private isFullScreen As Boolean = False
 
     '<summary>Current Volume</summary>
-    Private currentVolume As Integer = 0
+    Private currentVolume As Integer = VolumeFull
 
     '<summary>current play state</summary>
     Private currentState As PlayState = PlayState.Stopped
@@ -258,8 +258,7 @@ Public Class mainApp1
 
             '--Return 0, if video not available
             If hr = &H80040215 Then
-                ' False converts to 0 for the Integer result.
-                VideoWindowSize = False
+                VideoWindowSize = 0
                 '--Exit function
                 Return VideoWindowSize
             End If
